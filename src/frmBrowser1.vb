@@ -50,13 +50,13 @@ Friend Class frmBrowser1
 	End Sub
 	
 	
-	Private Sub brwWebBrowser_NavigateComplete(ByVal URL As String)
+	Private Sub brwWebBrowser_NavigateComplete(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles brwWebBrowser.Navigated
 		Dim i As Short
 		Dim bDupe As Boolean
 		
 		Me.Text = Me.brwWebBrowser.DocumentTitle
 		
-		For i = 0 To (Me.cboAddress.Items.Count - 10)
+		For i = 0 To (Me.cboAddress.Items.Count - 1)
             If VB6.GetItemString(Me.cboAddress, i) = Me.brwWebBrowser.Url.ToString Then
                 bDupe = True
                 Exit For
@@ -70,7 +70,7 @@ Friend Class frmBrowser1
 			Me.cboAddress.Items.RemoveAt(i)
 		End If
 		
-		Me.cboAddress.Items.Insert(i, Me.brwWebBrowser.Url.ToString)
+		Me.cboAddress.Items.Insert(0, Me.brwWebBrowser.Url.ToString)
 		Me.cboAddress.SelectedIndex = 0
 		
 		mbDontNavigateNow = False
@@ -148,6 +148,6 @@ Friend Class frmBrowser1
     End Sub
 	
     Private Sub brwWebBrowser_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles brwWebBrowser.DocumentCompleted
-
+        brwWebBrowser_DownloadComplete()
     End Sub
 End Class
