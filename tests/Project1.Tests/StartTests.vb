@@ -43,11 +43,21 @@ End Class
 Public Class ResizeTests
     Inherits BrowserTest
 
-    ' Job 7: 100 twips are about 7 pixels at 96 DPI.
+    ' Job 7: 100 twips are about 7 pixels at 96 DPI. The pane always reaches below the client area, so
+    ' the form's scroll bars come and go as it resizes: with scrolling off, the client area that the
+    ' form's handler saw is read in the same Resize event.
     <Fact> Public Sub AddressBoxAndBrowserFollowTheClientArea()
+        form.AutoScroll = False
+        Dim client As Size, belowPanel As Integer
+        AddHandler form.Resize,
+            Sub()
+                client = form.ClientRectangle.Size
+                belowPanel = client.Height - form.picAddress.Bottom
+            End Sub
         form.ClientSize = New Size(800, 600)
-        Assert.InRange(form.cboAddress.Width, 792, 794)
-        Assert.InRange(form.brwWebBrowser.Width, 792, 794)
-        Assert.InRange(form.brwWebBrowser.Height, 600 - form.picAddress.Bottom - 8, 600 - form.picAddress.Bottom - 6)
+        Assert.Equal(800, client.Width)
+        Assert.InRange(client.Width - form.cboAddress.Width, 6, 8)
+        Assert.InRange(client.Width - form.brwWebBrowser.Width, 6, 8)
+        Assert.InRange(belowPanel - form.brwWebBrowser.Height, 6, 8)
     End Sub
 End Class
