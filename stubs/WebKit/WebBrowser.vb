@@ -2,17 +2,18 @@
 ' Mono, which Debian does not ship; Mono loads it by the name mono-webkit when
 ' MONO_BROWSER_ENGINE=webkit. It renders nothing: it reads the page that an address names, keeps its
 ' title and the visited addresses, and raises the load events that WebBrowser turns into Navigating,
-' Navigated and DocumentCompleted. It shows one page at a time, so it is its own document.
+' Navigated and DocumentCompleted.
 '
 ' Visual Basic declares no event whose delegate returns a value, as IWebBrowser.CreateNewWindow's
 ' does, so no class here can implement IWebBrowser. Creating WebBrowser instead gives a proxy that
 ' casts to Mono.WebBrowser's interfaces and hands each call to the Engine member of that name and
-' signature; a call that Engine has no member for does nothing.
+' signature; a call that Engine has no member for does nothing. The engine shows one page at a time,
+' so the same proxy answers as the browser, its navigation and its document.
 <EngineProxy> Public Class WebBrowser
     Inherits ContextBoundObject
 End Class
 
-<AttributeUsage(AttributeTargets.Class)> Public Class EngineProxyAttribute
+<AttributeUsage(AttributeTargets.Class)> Friend Class EngineProxyAttribute
     Inherits ProxyAttribute
 
     Public Overrides Function CreateInstance(ByVal serverType As Type) As MarshalByRefObject
@@ -20,7 +21,7 @@ End Class
     End Function
 End Class
 
-Public Class EngineProxy
+Friend Class EngineProxy
     Inherits RealProxy
     Implements IRemotingTypeInfo
 
@@ -53,7 +54,7 @@ Public Class EngineProxy
     End Function
 End Class
 
-Public Class Engine
+Friend Class Engine
     Private ReadOnly proxy As EngineProxy
     Private host As System.Windows.Forms.WebBrowser
     Private shownUrl As String
