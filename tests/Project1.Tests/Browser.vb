@@ -28,11 +28,16 @@ Public MustInherit Class BrowserTest
     End Function
 
     Friend Shared Sub WaitIdle(ByVal browser As frmBrowser1)
+        WaitUntil(Function() Not browser.brwWebBrowser.IsBusy, "the page did not finish loading")
+    End Sub
+
+    ' Runs the message loop until done holds, for 10 seconds at most.
+    Friend Shared Sub WaitUntil(ByVal done As Func(Of Boolean), ByVal failure As String)
         Dim deadline = Date.Now.AddSeconds(10)
         Do
             Application.DoEvents()
-        Loop While browser.brwWebBrowser.IsBusy AndAlso Date.Now < deadline
-        Assert.False(browser.brwWebBrowser.IsBusy, "the page did not finish loading")
+        Loop Until done() OrElse Date.Now > deadline
+        Assert.True(done(), failure)
     End Sub
 
     ' A page of the test's own with this title; its address as the browser writes it.

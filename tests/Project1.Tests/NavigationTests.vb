@@ -94,10 +94,7 @@ Public Class NavigationTests
         Try
             Dim answered = server.BeginGetContext(Nothing, Nothing)
             TypeAddress("http://127.0.0.1:" & port & "/")
-            Dim deadline = Date.Now.AddSeconds(10)
-            While form.Text <> "Working..." AndAlso Date.Now < deadline
-                Application.DoEvents()
-            End While
+            WaitUntil(Function() form.Text = "Working...", "the caption never read Working...")
             Assert.Equal("Working...", form.Text)
             Dim html = Text.Encoding.UTF8.GetBytes("<html><head><title>Served page</title></head></html>")
             Dim response = server.EndGetContext(answered).Response
