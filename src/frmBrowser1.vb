@@ -76,7 +76,7 @@ Friend Class frmBrowser1
 		mbDontNavigateNow = False
 	End Sub
 	
-	Private Sub cboaddress_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboAddress.SelectedIndexChanged
+	Private Sub cboAddress_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboAddress.SelectedIndexChanged
 		
 		If mbDontNavigateNow Then Exit Sub
 		
@@ -93,7 +93,7 @@ Friend Class frmBrowser1
 
         ' Enter navigates to the typed text, the same as picking an item.
         If KeyAscii = 13 Then
-            cboaddress_SelectedIndexChanged(cboAddress, New System.EventArgs())
+            cboAddress_SelectedIndexChanged(cboAddress, New System.EventArgs())
         End If
         eventArgs.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
