@@ -92,7 +92,7 @@ Friend Class frmBrowser1
         On Error Resume Next
 
         ' Enter navigates to the typed text, the same as picking an item.
-        If KeyAscii = 13 Then
+        If KeyAscii = System.Windows.Forms.Keys.Return Then
             cboAddress_SelectedIndexChanged(cboAddress, New System.EventArgs())
         End If
         eventArgs.KeyChar = Chr(KeyAscii)
